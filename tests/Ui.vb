@@ -1,0 +1,125 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+Imports SOLNOTEC
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's forms on one UI thread of their own, reached through their default
+''' instances as the program's modules reach them, and answers the dialogs that they open: the
+''' text of each message box is kept in Messages and the box closed; a common dialog goes to
+''' Answer, or else its OK button is pressed.
+''' </summary>
+Public Module Ui
+
+    Public ReadOnly Messages As New ConcurrentQueue(Of String)
+    Public Answer As Action(Of CommonDialog)
+    Private marshal As Control
+    Private watcher As Threading.Timer
+    Private ReadOnly seen As New HashSet(Of Form)
+
+    Private Sub Start()
+        If marshal IsNot Nothing Then Return
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                marshal = New Control()
+                                marshal.CreateControl()
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        ready.WaitOne()
+        watcher = New Threading.Timer(AddressOf Watch, Nothing, 50, 50)
+    End Sub
+
+    Public Sub Run(ByVal action As Action)
+        Start()
+        marshal.Invoke(action)
+    End Sub
+
+    Public Function Run(Of T)(ByVal f As Func(Of T)) As T
+        Start()
+        Return CType(marshal.Invoke(f), T)
+    End Function
+
+    Friend ReadOnly Property Forms As Global.SOLNOTEC.My.MyProject.MyForms
+        Get
+            Return Global.SOLNOTEC.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>The main window as a new start shows it, with the settings at their defaults.</summary>
+    Public Function Fresh() As Form1
+        Answer = Nothing
+        TakeMessages()
+        Return Run(Function()
+                       Forms.out_set = Nothing
+                       Forms.about = Nothing
+                       Forms.Form1 = Nothing
+                       Settings1.Default.Reset()
+                       Forms.Form1.Show()
+                       Return Forms.Form1
+                   End Function)
+    End Function
+
+    Public Function TakeMessages() As String()
+        Dim all As New List(Of String)
+        Dim m As String = Nothing
+        While Messages.TryDequeue(m)
+            all.Add(m)
+        End While
+        Return all.ToArray()
+    End Function
+
+    ''' <summary>加载文件: get_str on a thread of its own, as Button3_Click starts it.</summary>
+    Public Sub LoadFiles(ByVal form As Form1)
+        Dim t As New Thread(AddressOf form.get_str)
+        t.Start()
+        t.Join()
+    End Sub
+
+    Public Function Field(ByVal o As Object, ByVal name As String) As Object
+        Dim t As Type = o.GetType()
+        Do
+            Dim fi As FieldInfo = t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+            If fi IsNot Nothing Then Return fi.GetValue(o)
+            t = t.BaseType
+        Loop
+    End Function
+
+    Public Sub Press(ByVal dialog As CommonDialog, ByVal button As String)
+        CType(Field(dialog, button), Button).PerformClick()
+    End Sub
+
+    Private Sub Watch(ByVal state As Object)
+        Dim open As Form()
+        Try
+            open = Application.OpenForms.Cast(Of Form)().ToArray()
+        Catch ex As Exception
+            Return
+        End Try
+        For Each f As Form In open
+            If f.Modal AndAlso f.Visible AndAlso f.IsHandleCreated Then
+                SyncLock seen
+                    If Not seen.Add(f) Then Continue For
+                End SyncLock
+                f.BeginInvoke(New Action(Sub() Reply(f)))
+            End If
+        Next
+    End Sub
+
+    Private Sub Reply(ByVal f As Form)
+        If f.GetType().Name = "MessageBoxForm" Then
+            Messages.Enqueue(CStr(Field(f, "msgbox_text")))
+            f.Close()
+        ElseIf Answer IsNot Nothing Then
+            Answer(CType(Field(f, "owner"), CommonDialog))
+        Else
+            Press(CType(Field(f, "owner"), CommonDialog), "okButton")
+        End If
+    End Sub
+
+End Module
