@@ -390,7 +390,7 @@ Partial Public Class Form1
                 End If
 
 
-                hanshu.txt2_hl_now(weizhi(x, y), jieguo(x, y).Length, hanshu.start_pre, hanshu.len_pre)
+                hanshu.txt2_hl_now(weizhi(x, y), jieguo(x, y).Length, 0, 0)
                 c_last = x
                 c_start = weizhi(x, y)
                 c_length = jieguo(x, y).Length
@@ -625,7 +625,7 @@ Partial Public Class Form1
                             Application.DoEvents()
                         Next
                     End If
-                    hanshu.txt1_hl_now(t1_start(f_now, n_now), t1_len(f_now, n_now), 0, 0)
+                    hanshu.txt1_hl_now(t1_start(f_now, n_now), t1_len(f_now, n_now), hanshu.f_pre, hanshu.n_pre)
                     hanshu.txt2_hl_now(weizhi(f_now, n_now), jieguo(f_now, n_now).Length, 0, 0)
                 End If
             Case Else
@@ -1423,7 +1423,7 @@ next_s:
             Next
 
 
-            If txt2s_Rz(0, 0) Is Nothing Then  '一个也未找到
+            If Array.TrueForAll(cntS_Rz, Function(c) c Is Nothing) Then  '一个也未找到
                 ReDim duan(0, 0)
                 ReDim jieguo(0, 0)
                 ReDim weizhi(0, 0)
@@ -1770,10 +1770,10 @@ Regex.Matches("test", txtn_now)
     Private Sub txt_pth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_pth.TextChanged
         '输入的路径，在输入过程中引起警告，在加载文件时再次判定，不合法不能加载。
         Dim pth_input = txt_pth.Text
-        ' The pattern is not anchored and only needs one backslash, optionally after a drive
-        ' letter. "D:\docs" and "\x" pass and "docs" fails. txt_pth is disabled, so its text
-        ' changes only through btn_sel_pth.
-        If System.Text.RegularExpressions.Regex.IsMatch(pth_input, "(?:[a-zA-Z]:)?\\") Then
+        ' The pattern is not anchored and only needs one backslash or slash, optionally after a
+        ' drive letter. "D:\docs", "/home" and "\x" pass and "docs" fails. txt_pth is disabled, so
+        ' its text changes only through btn_sel_pth.
+        If System.Text.RegularExpressions.Regex.IsMatch(pth_input, "(?:[a-zA-Z]:)?[\\/]") Then
             Label7.Text = ""
         Else
             Label7.Text = "路径不合法，请重新输入或点击【选择路径】按钮添加！"

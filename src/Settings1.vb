@@ -13,6 +13,14 @@ Friend NotInheritable Class Settings1
         End Get
     End Property
 
+    Public Overrides Sub Save()
+        ' Mono's Save writes a setting that was not read in this run as empty: read them all first.
+        For Each p As System.Configuration.SettingsProperty In Properties
+            Dim value As Object = Me(p.Name)
+        Next
+        MyBase.Save()
+    End Sub
+
     <System.Configuration.UserScopedSetting(), System.Configuration.DefaultSettingValue("")> _
     Public Property keyword1() As String
         Get

@@ -79,7 +79,12 @@ Module hanshu
 
     ''' <summary>Opens the file with the program that the system has for it.</summary>
     Public Sub open_file(ByVal path As String)
-        Process.Start(path)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Mono does not hand a document to the desktop's opener itself.
+            Process.Start("xdg-open", """" & path & """")
+        Else
+            Process.Start(path)
+        End If
     End Sub
 
     Private Sub hl_now(ByVal box As RichTextBox, ByVal hl_all As Boolean, ByVal start As Integer, ByVal length As Integer, ByVal prestart As Integer, ByVal prelength As Integer)

@@ -233,7 +233,7 @@ Public Class out_set
         Settings1.Default.keyword5 = ""
 
         For i As Integer = 0 To Form1.txt_keyword.Items.Count - 1
-            Form1.txt_keyword.Items.Remove(i)
+            Form1.txt_keyword.Items.RemoveAt(0)
         Next
         Settings1.Default.Save()
 

@@ -59,7 +59,10 @@ Public Module Ui
                        Forms.out_set = Nothing
                        Forms.about = Nothing
                        Forms.Form1 = Nothing
-                       Settings1.Default.Reset()
+                       For Each p As Configuration.SettingsProperty In Settings1.Default.Properties
+                           Settings1.Default(p.Name) = ComponentModel.TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
+                       Next
+                       Settings1.Default.Save()
                        Forms.Form1.Show()
                        Return Forms.Form1
                    End Function)
@@ -80,6 +83,31 @@ Public Module Ui
         t.Start()
         t.Join()
     End Sub
+
+    ''' <summary>Calls one of a form's own event handlers, as its control's event does.</summary>
+    Public Sub Raise(ByVal form As Object, ByVal handler As String, ByVal e As EventArgs)
+        form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {Nothing, e})
+    End Sub
+
+    ''' <summary>A mouse click on a control: a check box toggles, then Click is raised.</summary>
+    Public Sub ClickOn(ByVal c As Control)
+        c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' The format of each character of a box by its fore colour: R the current hit (the tests paint
+    ''' it red), W other hits (white), . base text (black). Mono paints no back colours.
+    ''' </summary>
+    Public Function Marks(ByVal box As RichTextBox) As String
+        Dim sb As New Text.StringBuilder
+        For i As Integer = 0 To box.TextLength - 1
+            box.Select(i, 1)
+            Dim c As Color = box.SelectionColor
+            sb.Append(If(c = Color.Red, "R", If(c = Color.White, "W", If(c = Color.Black, ".", "?"))))
+        Next
+        box.Select(0, 0)
+        Return sb.ToString()
+    End Function
 
     Public Function Field(ByVal o As Object, ByVal name As String) As Object
         Dim t As Type = o.GetType()
