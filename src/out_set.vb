@@ -244,6 +244,9 @@ Public Class out_set
     End Sub
 
     Private Sub out_set_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Mono's RichTextBox throws on SelectionFont over an empty text, and the handlers fired below
+        ' read it while the preview is still unbuilt; out rebuilds the preview at the end.
+        RichTextBox1.Text = " "
         Label3.Text = "帮助：1、点击" + Chr(-24144) + "清空重设" + Chr(-24143) + "清空现有设置；"
         txt_pre_n.Text = Settings1.Default.outn_pre
         txt_next_n.Text = Settings1.Default.outn_next
