@@ -140,6 +140,15 @@ Public Module Ui
     End Sub
 
     Private Sub Reply(ByVal f As Form)
+        ' A common dialog's form is shown again by its next ShowDialog.
+        Dim hidden As EventHandler = Nothing
+        hidden = Sub()
+                     RemoveHandler f.VisibleChanged, hidden
+                     SyncLock seen
+                         seen.Remove(f)
+                     End SyncLock
+                 End Sub
+        AddHandler f.VisibleChanged, hidden
         If f.GetType().Name = "MessageBoxForm" Then
             Messages.Enqueue(CStr(Field(f, "msgbox_text")))
             f.Close()
