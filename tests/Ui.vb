@@ -23,6 +23,8 @@ Public Module Ui
         If marshal IsNot Nothing Then Return
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
+                                ' Mono's own glitches in painting come here instead of its exception dialog.
+                                AddHandler Application.ThreadException, Sub(sender, e) Console.WriteLine("UI thread: " & e.Exception.Message)
                                 marshal = New Control()
                                 marshal.CreateControl()
                                 ready.Set()
@@ -59,6 +61,10 @@ Public Module Ui
                        Forms.out_set = Nothing
                        Forms.about = Nothing
                        Forms.Form1 = Nothing
+                       ' libgdiplus is not thread-safe: let the finalizers of the old forms' buffers
+                       ' run while this thread, which paints, waits.
+                       GC.Collect()
+                       GC.WaitForPendingFinalizers()
                        For Each p As Configuration.SettingsProperty In Settings1.Default.Properties
                            Settings1.Default(p.Name) = ComponentModel.TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
                        Next
@@ -111,11 +117,12 @@ Public Module Ui
 
     Public Function Field(ByVal o As Object, ByVal name As String) As Object
         Dim t As Type = o.GetType()
-        Do
+        Do While t IsNot Nothing
             Dim fi As FieldInfo = t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
             If fi IsNot Nothing Then Return fi.GetValue(o)
             t = t.BaseType
         Loop
+        Return Nothing
     End Function
 
     Public Sub Press(ByVal dialog As CommonDialog, ByVal button As String)
@@ -151,6 +158,8 @@ Public Module Ui
         AddHandler f.VisibleChanged, hidden
         If f.GetType().Name = "MessageBoxForm" Then
             Messages.Enqueue(CStr(Field(f, "msgbox_text")))
+            f.Close()
+        ElseIf Field(f, "owner") Is Nothing Then
             f.Close()
         ElseIf Answer IsNot Nothing Then
             Answer(CType(Field(f, "owner"), CommonDialog))
