@@ -103,7 +103,9 @@ Public Class MainWindowTests
                                     Forms.about.Show()
                                     Return Forms.about
                                 End Function)
-        Assert.Equal("SOLNOTEC 版本 1.0.0.0", Ui.Run(Function() a.lb_name.Text & " " & a.lb_version.Text))
+        ' My.Application.Info tells of the program that runs: SOLNOTEC.exe, or here the test runner.
+        Dim info As ApplicationServices.AssemblyInfo = Global.SOLNOTEC.My.MyProject.Application.Info
+        Assert.Equal(info.Title & " 版本 " & info.Version.ToString(), Ui.Run(Function() a.lb_name.Text & " " & a.lb_version.Text))
         Ui.Run(Sub() a.btn_ok.PerformClick())
         Assert.True(Ui.Run(Function() a.IsDisposed))
     End Sub

@@ -35,6 +35,24 @@ Public Module Ui
         t.Start()
         ready.WaitOne()
         watcher = New Threading.Timer(AddressOf Watch, Nothing, 50, 50)
+        AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf TearDown
+    End Sub
+
+    ''' <summary>
+    ''' Disposes the forms while Mono's X11 driver is still there: the finalizers of their buffers
+    ''' fail once it is gone, and the runner would exit with an error.
+    ''' </summary>
+    Private Sub TearDown(ByVal sender As Object, ByVal e As EventArgs)
+        Run(Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                    f.Dispose()
+                Next
+                Forms.Form1 = Nothing
+                Forms.out_set = Nothing
+                Forms.about = Nothing
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
+            End Sub)
     End Sub
 
     Public Sub Run(ByVal action As Action)
@@ -85,9 +103,13 @@ Public Module Ui
 
     ''' <summary>加载文件: get_str on a thread of its own, as Button3_Click starts it.</summary>
     Public Sub LoadFiles(ByVal form As Form1)
-        Dim t As New Thread(AddressOf form.get_str)
-        t.Start()
-        t.Join()
+        ' The UI thread waits meanwhile: libgdiplus and Mono's X11 driver are not safe for two
+        ' threads that draw at once.
+        Run(Sub()
+                Dim t As New Thread(AddressOf form.get_str)
+                t.Start()
+                t.Join()
+            End Sub)
     End Sub
 
     ''' <summary>Calls one of a form's own event handlers, as its control's event does.</summary>
