@@ -14,9 +14,9 @@ Friend NotInheritable Class Settings1
     End Property
 
     Public Overrides Sub Save()
-        ' Mono's Save writes a setting that was not read in this run as empty: read them all first.
+        ' Mono's Save writes a setting that was not set in this run as empty: set each to its value.
         For Each p As System.Configuration.SettingsProperty In Properties
-            Dim value As Object = Me(p.Name)
+            Me(p.Name) = Me(p.Name)
         Next
         MyBase.Save()
     End Sub

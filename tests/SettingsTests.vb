@@ -32,13 +32,14 @@ Public Class SettingsTests
         Next
         Dim kept As String() = {"k2", "k3", "k4", "k5", "k6"}
         Assert.Equal(kept, Items(f))
-        Dim g As Form1 = Ui.Run(Function()
-                                    Settings1.Default.Reload()
-                                    Forms.Form1 = Nothing
-                                    Forms.Form1.Show()
-                                    Return Forms.Form1
-                                End Function)
+        Dim g As Form1 = Ui.Restart()
         Assert.Equal(kept, Items(g))
+        ' The other settings came through the saves too.
+        Choose(g, Path.GetDirectoryName(p))
+        Ui.LoadFiles(g)
+        Search(g, "k6")
+        SelectNode(g, "0_0")
+        Assert.Equal("1、k1 k2 k3 k4 k5 k6" & vbCr & "（" & p & "）" & vbCr & vbCr, Ui.Run(Function() g.RichTextBox1.Text))
     End Sub
 
     <Fact>
@@ -160,10 +161,7 @@ Public Class SettingsTests
                End Sub)
         Assert.Equal("n|context|lf|（|pth|）|lf| False False 五号 15", Ui.Run(Function() o.TextBox1.Text & " " & o.toolbasebold.Checked & " " & o.CheckBox1.Checked & " " & o.toolhlsize.Text & " " & o.txt_pre_n.Text))
         Assert.Empty(Items(f))
-        Assert.Equal("", Ui.Run(Function()
-                                    Settings1.Default.Reload()
-                                    Return Settings1.Default.keyword1
-                                End Function))
+        Assert.Empty(Items(Ui.Restart()))
     End Sub
 
 End Class

@@ -71,10 +71,20 @@ Public Module Ui
         End Get
     End Property
 
-    ''' <summary>The main window as a new start shows it, with the settings at their defaults.</summary>
+    ''' <summary>The main window as the first start shows it: no settings saved yet.</summary>
     Public Function Fresh() As Form1
         Answer = Nothing
         TakeMessages()
+        ' Mono keeps them in <local application data>/<company>/<exe>_<evidence>_<hash>/user.config.
+        Dim exe As String = Path.GetFileName(Assembly.GetEntryAssembly().Location) & "_"
+        For Each saved As String In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories)
+            If Path.GetFileName(Path.GetDirectoryName(saved)).StartsWith(exe) Then File.Delete(saved)
+        Next
+        Return Restart()
+    End Function
+
+    ''' <summary>A new start: the settings are read anew from what the last run saved.</summary>
+    Public Function Restart() As Form1
         Return Run(Function()
                        Forms.out_set = Nothing
                        Forms.about = Nothing
@@ -83,10 +93,8 @@ Public Module Ui
                        ' run while this thread, which paints, waits.
                        GC.Collect()
                        GC.WaitForPendingFinalizers()
-                       For Each p As Configuration.SettingsProperty In Settings1.Default.Properties
-                           Settings1.Default(p.Name) = ComponentModel.TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
-                       Next
-                       Settings1.Default.Save()
+                       GetType(Settings1).GetField("defaultInstance", BindingFlags.NonPublic Or BindingFlags.Static) _
+                           .SetValue(Nothing, Configuration.SettingsBase.Synchronized(New Settings1()))
                        Forms.Form1.Show()
                        Return Forms.Form1
                    End Function)
