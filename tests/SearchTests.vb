@@ -145,12 +145,15 @@ Public Class SearchTests
                End Sub)
         Assert.Equal("R", String.Concat(Ui.Run(Function() Marks(f.RichTextBox1)).Distinct().Where(Function(c) c <> "."c)))
         Assert.Equal("....RRRRR................", Ui.Run(Function() Marks(f.RichTextBox2)))
+        ' Moving on gives the previous hit the base format back.
+        Ui.Run(Sub() Ui.Raise(f, "link_next_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing)))
+        Assert.Equal("....................RRRRR", Ui.Run(Function() Marks(f.RichTextBox2)))
         Ui.Run(Sub()
                    Ui.ClickOn(f.chk_hl_t1)
                    Ui.ClickOn(f.chk_hl_t2)
                End Sub)
         Assert.Equal(2, Ui.Run(Function() Marks(f.RichTextBox1)).Count(Function(c) c = "W"c) \ 5)
-        Assert.Equal("....RRRRR...........WWWWW", Ui.Run(Function() Marks(f.RichTextBox2)))
+        Assert.Equal("....WWWWW...........RRRRR", Ui.Run(Function() Marks(f.RichTextBox2)))
     End Sub
 
     <Fact>
