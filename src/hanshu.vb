@@ -51,12 +51,12 @@ Module hanshu
 
     ''' <summary>Gives a range of RichTextBox1 the format of other hits.</summary>
     Public Sub txt1_highlight(ByVal start As Integer, ByVal length As Integer)
-        paint(Form1.RichTextBox1, start, length, Settings1.Default.hlfont, Settings1.Default.hlforecolor, Settings1.Default.hlbackcolor)
+        highlight(Form1.RichTextBox1, start, length)
     End Sub
 
     ''' <summary>Gives a range of RichTextBox2 the format of other hits.</summary>
     Public Sub txt2_highlight(ByVal start As Integer, ByVal length As Integer)
-        paint(Form1.RichTextBox2, start, length, Settings1.Default.hlfont, Settings1.Default.hlforecolor, Settings1.Default.hlbackcolor)
+        highlight(Form1.RichTextBox2, start, length)
     End Sub
 
     ''' <summary>
@@ -90,13 +90,17 @@ Module hanshu
     Private Sub hl_now(ByVal box As RichTextBox, ByVal hl_all As Boolean, ByVal start As Integer, ByVal length As Integer, ByVal prestart As Integer, ByVal prelength As Integer)
         If prelength > 0 Then
             If hl_all Then
-                paint(box, prestart, prelength, Settings1.Default.hlfont, Settings1.Default.hlforecolor, Settings1.Default.hlbackcolor)
+                highlight(box, prestart, prelength)
             Else
                 paint(box, prestart, prelength, Settings1.Default.basefont, Settings1.Default.baseforecolor, Settings1.Default.basebackcolor)
             End If
         End If
         paint(box, start, length, Settings1.Default.hlnowfont, Settings1.Default.hlnowforecolor, Settings1.Default.hlnowbackcolor)
         box.ScrollToCaret()
+    End Sub
+
+    Private Sub highlight(ByVal box As RichTextBox, ByVal start As Integer, ByVal length As Integer)
+        paint(box, start, length, Settings1.Default.hlfont, Settings1.Default.hlforecolor, Settings1.Default.hlbackcolor)
     End Sub
 
     Private Sub paint(ByVal box As RichTextBox, ByVal start As Integer, ByVal length As Integer, ByVal font As Font, ByVal forecolor As Color, ByVal backcolor As Color)

@@ -1,5 +1,4 @@
 Imports System.IO.Compression
-Imports System.Threading
 Imports SOLNOTEC
 
 ''' <summary>Folders of files for the tests, and the user's steps that load and search them.</summary>

@@ -47,12 +47,19 @@ Public Module Ui
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                     f.Dispose()
                 Next
-                Forms.Form1 = Nothing
-                Forms.out_set = Nothing
-                Forms.about = Nothing
-                GC.Collect()
-                GC.WaitForPendingFinalizers()
+                CloseForms()
             End Sub)
+    End Sub
+
+    ''' <summary>Disposes the default instances of the forms.</summary>
+    Private Sub CloseForms()
+        Forms.out_set = Nothing
+        Forms.about = Nothing
+        Forms.Form1 = Nothing
+        ' libgdiplus is not thread-safe: let the finalizers of the old forms' buffers run while
+        ' this thread, which paints, waits.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     Public Sub Run(ByVal action As Action)
@@ -86,13 +93,7 @@ Public Module Ui
     ''' <summary>A new start: the settings are read anew from what the last run saved.</summary>
     Public Function Restart() As Form1
         Return Run(Function()
-                       Forms.out_set = Nothing
-                       Forms.about = Nothing
-                       Forms.Form1 = Nothing
-                       ' libgdiplus is not thread-safe: let the finalizers of the old forms' buffers
-                       ' run while this thread, which paints, waits.
-                       GC.Collect()
-                       GC.WaitForPendingFinalizers()
+                       CloseForms()
                        GetType(Settings1).GetField("defaultInstance", BindingFlags.NonPublic Or BindingFlags.Static) _
                            .SetValue(Nothing, Configuration.SettingsBase.Synchronized(New Settings1()))
                        Forms.Form1.Show()
@@ -186,15 +187,16 @@ Public Module Ui
                      End SyncLock
                  End Sub
         AddHandler f.VisibleChanged, hidden
+        Dim dialog As CommonDialog = TryCast(Field(f, "owner"), CommonDialog)
         If f.GetType().Name = "MessageBoxForm" Then
             Messages.Enqueue(CStr(Field(f, "msgbox_text")))
             f.Close()
-        ElseIf Field(f, "owner") Is Nothing Then
+        ElseIf dialog Is Nothing Then
             f.Close()
         ElseIf Answer IsNot Nothing Then
-            Answer(CType(Field(f, "owner"), CommonDialog))
+            Answer(dialog)
         Else
-            Press(CType(Field(f, "owner"), CommonDialog), "okButton")
+            Press(dialog, "okButton")
         End If
     End Sub
 
