@@ -108,7 +108,7 @@ Partial Class Form1
         '
         'btn_go
         '
-        Me.btn_go.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.btn_go.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btn_go.Location = New System.Drawing.Point(548, 79)
         Me.btn_go.Name = "btn_go"
         Me.btn_go.Size = New System.Drawing.Size(70, 22)
@@ -133,7 +133,7 @@ Partial Class Form1
         '
         'btn_sel_pth
         '
-        Me.btn_sel_pth.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.btn_sel_pth.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btn_sel_pth.Location = New System.Drawing.Point(548, 24)
         Me.btn_sel_pth.Name = "btn_sel_pth"
         Me.btn_sel_pth.Size = New System.Drawing.Size(71, 23)
@@ -143,7 +143,7 @@ Partial Class Form1
         '
         'Button3
         '
-        Me.Button3.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.Button3.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Button3.Location = New System.Drawing.Point(548, 50)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(70, 25)
@@ -168,7 +168,7 @@ Partial Class Form1
         '
         'chk_txt
         '
-        Me.chk_txt.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.chk_txt.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.chk_txt.AutoSize = True
         Me.chk_txt.Location = New System.Drawing.Point(76, 3)
         Me.chk_txt.Name = "chk_txt"
@@ -179,7 +179,7 @@ Partial Class Form1
         '
         'chk_rtf
         '
-        Me.chk_rtf.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.chk_rtf.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.chk_rtf.AutoSize = True
         Me.chk_rtf.Location = New System.Drawing.Point(156, 3)
         Me.chk_rtf.Name = "chk_rtf"
@@ -190,7 +190,7 @@ Partial Class Form1
         '
         'chk_xml
         '
-        Me.chk_xml.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.chk_xml.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.chk_xml.AutoSize = True
         Me.chk_xml.Location = New System.Drawing.Point(417, 3)
         Me.chk_xml.Name = "chk_xml"
@@ -201,7 +201,7 @@ Partial Class Form1
         '
         'chk_htm
         '
-        Me.chk_htm.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.chk_htm.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.chk_htm.AutoSize = True
         Me.chk_htm.Location = New System.Drawing.Point(314, 3)
         Me.chk_htm.Name = "chk_htm"
@@ -212,7 +212,7 @@ Partial Class Form1
         '
         'chk_doc
         '
-        Me.chk_doc.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.chk_doc.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.chk_doc.AutoSize = True
         Me.chk_doc.Location = New System.Drawing.Point(230, 3)
         Me.chk_doc.Name = "chk_doc"
@@ -223,7 +223,7 @@ Partial Class Form1
         '
         'Chk_all
         '
-        Me.Chk_all.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Chk_all.Anchor = System.Windows.Forms.AnchorStyles.Top
         Me.Chk_all.AutoSize = True
         Me.Chk_all.Location = New System.Drawing.Point(514, 3)
         Me.Chk_all.Name = "Chk_all"
@@ -517,7 +517,7 @@ Partial Class Form1
         '
         'txt_pth
         '
-        Me.txt_pth.Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txt_pth.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txt_pth.Enabled = False
         Me.txt_pth.Location = New System.Drawing.Point(76, 27)
         Me.txt_pth.Name = "txt_pth"
@@ -534,7 +534,7 @@ Partial Class Form1
         '
         'Label6
         '
-        Me.Label6.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.Label6.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Label6.AutoSize = True
         Me.Label6.Location = New System.Drawing.Point(9, 3)
         Me.Label6.Name = "Label6"
@@ -544,7 +544,7 @@ Partial Class Form1
         '
         'chk_eab_sub
         '
-        Me.chk_eab_sub.Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.chk_eab_sub.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.chk_eab_sub.AutoSize = True
         Me.chk_eab_sub.Location = New System.Drawing.Point(78, 51)
         Me.chk_eab_sub.Name = "chk_eab_sub"
@@ -555,7 +555,7 @@ Partial Class Form1
         '
         'Label5
         '
-        Me.Label5.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.Label5.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Label5.AutoSize = True
         Me.Label5.Location = New System.Drawing.Point(7, 82)
         Me.Label5.Name = "Label5"
@@ -565,7 +565,7 @@ Partial Class Form1
         '
         'Label4
         '
-        Me.Label4.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.Label4.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Label4.AutoSize = True
         Me.Label4.Location = New System.Drawing.Point(8, 32)
         Me.Label4.Name = "Label4"
@@ -575,7 +575,7 @@ Partial Class Form1
         '
         'txt_keyword
         '
-        Me.txt_keyword.Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txt_keyword.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txt_keyword.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Append
         Me.txt_keyword.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.txt_keyword.FormattingEnabled = True

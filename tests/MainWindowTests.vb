@@ -56,6 +56,17 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub The_type_boxes_and_the_refine_box_lie_inside_their_group_clear_of_the_keyword_box()
+        Dim f As Form1 = Ui.Fresh()
+        Ui.Run(Sub()
+                   For Each c As Control In {f.chk_txt, f.chk_rtf, f.chk_doc, f.chk_htm, f.chk_xml, f.Chk_all, f.rztsearch_chk}
+                       Assert.True(f.GroupBox2.ClientRectangle.Contains(c.Bounds), c.Name & " " & c.Bounds.ToString())
+                       Assert.False(c.Bounds.IntersectsWith(f.txt_keyword.Bounds), c.Name & " " & c.Bounds.ToString())
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub The_text_box_menu_selects_all_copies_and_sets_the_font()
         Dim f As Form1 = Ui.Fresh()
         Ui.Run(Sub()
