@@ -107,8 +107,11 @@ Partial Public Class Form1
         ' get_str runs on this separate thread and writes straight to labels and buttons. That
         ' only works because Form1_Load turns off CheckForIllegalCrossThreadCalls. With the check
         ' on, those writes raise InvalidOperationException.
+        ' This thread waits for it: Mono's libgdiplus crashes when the window paints while get_str
+        ' writes to it.
         Dim t As New Threading.Thread(AddressOf get_str)
         t.Start()
+        t.Join()
     End Sub
 
 

@@ -110,15 +110,9 @@ Public Module Ui
         Return all.ToArray()
     End Function
 
-    ''' <summary>加载文件: get_str on a thread of its own, as Button3_Click starts it.</summary>
+    ''' <summary>加载文件.</summary>
     Public Sub LoadFiles(ByVal form As Form1)
-        ' The UI thread waits meanwhile: libgdiplus and Mono's X11 driver are not safe for two
-        ' threads that draw at once.
-        Run(Sub()
-                Dim t As New Thread(AddressOf form.get_str)
-                t.Start()
-                t.Join()
-            End Sub)
+        Run(Sub() form.Button3.PerformClick())
     End Sub
 
     ''' <summary>Calls one of a form's own event handlers, as its control's event does.</summary>
