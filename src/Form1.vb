@@ -177,16 +177,16 @@ Partial Public Class Form1
                             ' "context" token, d_start keeps its earlier value.
                             dtpstr = dtpstr & duan(wj_n, jg_n)
                         ElseIf form = "lf" Then
-                            ' A single vbCr keeps one character per break, so the offsets counted
+                            ' A single vbLf keeps one character per break, so the offsets counted
                             ' in dtpstr stay aligned with RichTextBox1's text.
-                            dtpstr = dtpstr & vbCr
+                            dtpstr = dtpstr & vbLf
                         Else
                             dtpstr = dtpstr & form
                         End If
                         '防止程序卡顿，未响应
                         Application.DoEvents()
                     Next
-                    dtpstr = dtpstr & vbCr
+                    dtpstr = dtpstr & vbLf
                     '记住各段落结果在各段落中的开始位置，长度
                     t1_start(wj_n, jg_n) = d_start + induanstart(wj_n, jg_n)
                     t1_len(wj_n, jg_n) = jieguo(wj_n, jg_n).Length
@@ -267,14 +267,14 @@ Partial Public Class Form1
                         start_ds = ck.Length
                         ck = ck & duan(x, jg_n)
                     ElseIf form = "lf" Then
-                        ck = ck & vbCr
+                        ck = ck & vbLf
                     Else
                         ck = ck & form
                     End If
                     '防止程序卡顿，未响应
                     Application.DoEvents()
                 Next
-                ck = ck & vbCr
+                ck = ck & vbLf
                 '记住各段落结果在各段落中的开始位置，长度
                 t1_start(x, jg_n) = start_ds + induanstart(x, jg_n)
                 t1_len(x, jg_n) = jieguo(x, jg_n).Length
@@ -355,13 +355,13 @@ Partial Public Class Form1
                 ElseIf form = "context" Then
                     ck = ck & duan(x, y)
                 ElseIf form = "lf" Then
-                    ck = ck & vbCr
+                    ck = ck & vbLf
                 Else
                     ck = ck & form
                 End If
             Next
 
-            ck = ck & vbCr
+            ck = ck & vbLf
             t_start = ck.IndexOf(jieguo(x, y), 0)
             t_len = jieguo(x, y).Length
             RichTextBox1.Text = ck
@@ -1316,11 +1316,11 @@ Partial Public Class Form1
                         ReDim Preserve str_file(x)
                         ReDim Preserve file_name_ok(x)
                         file_name_ok(x) = file_name(f_n)
-                        ' Turns each CRLF into a single vbCr, so every line break is one
+                        ' Turns each CRLF into a single vbLf, so every line break is one
                         ' character. The offsets Regex reports on this text then line up with
                         ' positions in a RichTextBox, which also counts each break as one
                         ' character.
-                        str_file(x) = Regex.Replace(str_ks, "\r\n", vbCr)
+                        str_file(x) = Regex.Replace(str_ks, "\r\n", vbLf)
                         x = x + 1
                     End If
                     f_n = f_n + 1

@@ -58,7 +58,7 @@ Public Class out_set
     ''' <param name="s">显示格式，各项以|分隔</param>
     Public Function out(s As String, dft As Boolean)
         ' Rebuilds the whole preview from the format string, replacing any formatting applied by
-        ' hand. Each token is rendered twice, once per sample result, with vbCr between the two.
+        ' hand. Each token is rendered twice, once per sample result, with vbLf between the two.
         ' "n", "pth", "context" and "lf" are tokens; anything else is printed as is. The trailing
         ' "|" yields a final empty token that adds nothing.
         RichTextBox1.Text = ""
@@ -73,12 +73,12 @@ Public Class out_set
             ElseIf v = "context" Then
                 RichTextBox1.Text &= "这是显示的是一段测试文本，它是检索到的结果。本段文本中的高亮关键词是当前高亮关键词。"
             ElseIf v = "lf" Then
-                RichTextBox1.Text &= vbCr
+                RichTextBox1.Text &= vbLf
             Else
                 RichTextBox1.Text &= v
             End If
         Next
-        RichTextBox1.Text &= vbCr
+        RichTextBox1.Text &= vbLf
         For Each v As String In f
             If v = "n" Then
                 RichTextBox1.Text &= "2、"
@@ -87,7 +87,7 @@ Public Class out_set
             ElseIf v = "context" Then
                 RichTextBox1.Text &= "这里是第二段检索结果，当您在【检索结果列表】中选择了单一结果节点时，我是不会显示的。"
             ElseIf v = "lf" Then
-                RichTextBox1.Text &= vbCr
+                RichTextBox1.Text &= vbLf
             Else
                 RichTextBox1.Text &= v
             End If
@@ -153,15 +153,15 @@ Public Class out_set
         ' saved as the inverse.
         If CheckBox1.Checked = True Then
             Settings1.Default.basic_out = False
-            ' "^p" is the entry for a line break and is stored as vbCr. Any other text, empty
+            ' "^p" is the entry for a line break and is stored as vbLf. Any other text, empty
             ' included, is stored as typed.
             If txt_Pchr.Text = "^p" Then
-                Settings1.Default.outchr_pre = vbCr
+                Settings1.Default.outchr_pre = vbLf
             Else
                 Settings1.Default.outchr_pre = txt_Pchr.Text
             End If
             If txt_nchr.Text = "^p" Then
-                Settings1.Default.outchr_next = vbCr
+                Settings1.Default.outchr_next = vbLf
             Else
                 Settings1.Default.outchr_next = txt_nchr.Text
             End If

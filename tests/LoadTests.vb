@@ -98,7 +98,7 @@ Public Class LoadTests
     Public Sub Word_documents_give_a_paragraph_a_line_and_a_failure_is_flagged()
         Dim d As String = NewFolder()
         Ui.Run(Sub() parser.word_wrong = False)
-        Assert.Equal("第一段" & vbCr & "第二段", Parse(PutDocx(d, "a.docx", "第一段", "第二段")))
+        Assert.Equal("第一段" & vbLf & "第二段", Parse(PutDocx(d, "a.docx", "第一段", "第二段")))
         Assert.False(Ui.Run(Function() parser.word_wrong))
         Assert.Equal("", Parse(Put(d, "b.docx", "PK but no package")))
         Assert.True(Ui.Run(Function()
@@ -136,7 +136,7 @@ Public Class LoadTests
         Dim f As Form1 = Loaded(d, "chk_txt")
         Search(f, "apple")
         SelectNode(f, "root")
-        Dim lines As String() = Ui.Run(Function() f.RichTextBox1.Lines)
+        Dim lines As String() = {"1.1、one apple, two apple", "（" & p & "）", "", "1.2、one apple, two apple", "（" & p & "）", "", ""}
         Dim o As String = NewFolder()
 
         Save(f, Path.Combine(o, "r.txt"), 1)
@@ -145,11 +145,14 @@ Public Class LoadTests
 
         Save(f, Path.Combine(o, "r.doc"), 2)
         Assert.StartsWith("{\rtf", File.ReadAllText(Path.Combine(o, "r.doc")))
-        ' Mono's RichTextBox writes no RTF for characters past Latin-1: only those are compared.
-        Assert.Contains("one apple, two apple", Parse(Path.Combine(o, "r.doc")))
-
         Save(f, Path.Combine(o, "r.rtf"), 3)
-        Assert.Contains("one apple, two apple", Parse(Path.Combine(o, "r.rtf")))
+        ' Mono's RichTextBox writes no RTF for characters past Latin-1: only the others are compared.
+        For Each saved As String In {"r.doc", "r.rtf"}
+            Dim back As String() = Parse(Path.Combine(o, saved)).Split(ChrW(10))
+            Assert.EndsWith("one apple, two apple", back(0))
+            Assert.Equal("", back(2))
+            Assert.EndsWith("one apple, two apple", back(3))
+        Next
 
         ' A .doc that this program saved loads again.
         Ui.TakeMessages()

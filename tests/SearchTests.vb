@@ -75,13 +75,16 @@ Public Class SearchTests
     Public Sub Choosing_root_file_or_hit_fills_both_boxes_and_marks_the_hits()
         Dim pa As String = Nothing, pb As String = Nothing
         Dim f As Form1 = TwoFiles(pa, pb)
-        Dim e1 As String = "red apple and green appl" & vbCr & "（" & pa & "）" & vbCr & vbCr
-        Dim e2 As String = "pple and green apple" & vbCr & "（" & pa & "）" & vbCr & vbCr
-        Dim e3 As String = "one apple" & vbCr & "（" & pb & "）" & vbCr & vbCr
+        Dim e1 As String = "red apple and green appl" & vbLf & "（" & pa & "）" & vbLf & vbLf
+        Dim e2 As String = "pple and green apple" & vbLf & "（" & pa & "）" & vbLf & vbLf
+        Dim e3 As String = "one apple" & vbLf & "（" & pb & "）" & vbLf & vbLf
 
         SelectNode(f, "root")
         Dim all As String = "1.1、" & e1 & "1.2、" & e2 & "2.1、" & e3
         Assert.Equal(all, Box1(f))
+        ' A line for each lf token and one after each result.
+        Assert.Equal({"1.1、red apple and green appl", "（" & pa & "）", "", "1.2、pple and green apple", "（" & pa & "）", "",
+                      "2.1、one apple", "（" & pb & "）", "", ""}, Ui.Run(Function() f.RichTextBox1.Lines))
         Dim m1 As String = Ui.Run(Function() Marks(f.RichTextBox1))
         Assert.Equal(New String("."c, 8) & "RRRRR", m1.Substring(0, 13))
         Assert.Equal("WWWWW", m1.Substring(("1.1、" & e1 & "1.2、pple and green ").Length, 5))
@@ -96,7 +99,7 @@ Public Class SearchTests
 
         SelectNode(f, "0_1")
         Assert.Equal("2、" & e2, Box1(f))
-        Assert.StartsWith(".................RRRRR..", Ui.Run(Function() Marks(f.RichTextBox1)))
+        Assert.StartsWith(".................RRRRR" & vbLf & ".", Ui.Run(Function() Marks(f.RichTextBox1)))
         Assert.Equal("....WWWWW" & New String("."c, 11) & "RRRRR", Ui.Run(Function() Marks(f.RichTextBox2)))
         SelectNode(f, "0_0")
         Assert.Equal("....RRRRR" & New String("."c, 11) & "WWWWW", Ui.Run(Function() Marks(f.RichTextBox2)))
@@ -143,7 +146,7 @@ Public Class SearchTests
                    Ui.ClickOn(f.chk_hl_t1)
                    Ui.ClickOn(f.chk_hl_t2)
                End Sub)
-        Assert.Equal("R", String.Concat(Ui.Run(Function() Marks(f.RichTextBox1)).Distinct().Where(Function(c) c <> "."c)))
+        Assert.Equal("R", String.Concat(Ui.Run(Function() Marks(f.RichTextBox1)).Distinct().Where(Function(c) c <> "."c AndAlso c <> vbLf)))
         Assert.Equal("....RRRRR................", Ui.Run(Function() Marks(f.RichTextBox2)))
         ' Moving on gives the previous hit the base format back.
         Ui.Run(Sub() Ui.Raise(f, "link_next_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing)))

@@ -39,7 +39,7 @@ Public Class SettingsTests
         Ui.LoadFiles(g)
         Search(g, "k6")
         SelectNode(g, "0_0")
-        Assert.Equal("1、k1 k2 k3 k4 k5 k6" & vbCr & "（" & p & "）" & vbCr & vbCr, Ui.Run(Function() g.RichTextBox1.Text))
+        Assert.Equal("1、k1 k2 k3 k4 k5 k6" & vbLf & "（" & p & "）" & vbLf & vbLf, Ui.Run(Function() g.RichTextBox1.Text))
     End Sub
 
     <Fact>
@@ -59,14 +59,14 @@ Public Class SettingsTests
                    o.set_cr.PerformClick()
                End Sub)
         Assert.Equal("n|context| @ |pth|lf|", Ui.Run(Function() o.TextBox1.Text))
-        Assert.Equal("1、这是显示的是一段测试文本，它是检索到的结果。本段文本中的高亮关键词是当前高亮关键词。 @ D:\test\a.txt" & vbCr & vbCr &
-                     "2、这里是第二段检索结果，当您在【检索结果列表】中选择了单一结果节点时，我是不会显示的。 @ D:\test\例子\b.txt" & vbCr,
-                     Ui.Run(Function() o.RichTextBox1.Text))
+        Assert.Equal({"1、这是显示的是一段测试文本，它是检索到的结果。本段文本中的高亮关键词是当前高亮关键词。 @ D:\test\a.txt", "",
+                      "2、这里是第二段检索结果，当您在【检索结果列表】中选择了单一结果节点时，我是不会显示的。 @ D:\test\例子\b.txt", ""},
+                     Ui.Run(Function() o.RichTextBox1.Lines))
         Ui.Run(Sub() o.Button2.PerformClick())
         Assert.True(Ui.Run(Function() o.IsDisposed))
         Assert.Equal("n|context| @ |pth|lf|", Ui.Run(Function() Settings1.Default.set_out))
         SelectNode(f, "0_0")
-        Assert.Equal("1、one apple @ " & p & vbCr & vbCr, Ui.Run(Function() f.RichTextBox1.Text))
+        Assert.Equal("1、one apple @ " & p & vbLf & vbLf, Ui.Run(Function() f.RichTextBox1.Text))
     End Sub
 
     <Fact>
@@ -128,11 +128,11 @@ Public Class SettingsTests
                End Sub)
         Ui.Run(Sub()
                    Dim s As Settings1 = Settings1.Default
-                   Assert.Equal({"False", vbCr, "。", "False", "True", "20", "30"},
+                   Assert.Equal({"False", vbLf, "。", "False", "True", "20", "30"},
                                 {CStr(s.basic_out), s.outchr_pre, s.outchr_next, CStr(s.prechr_ild), CStr(s.nextchr_ild), CStr(s.outn_pre), CStr(s.outn_next)})
                End Sub)
         o = OpenDialog(f)
-        Assert.Equal("True " & vbCr & " 。 False True 20 30", Ui.Run(Function() o.CheckBox1.Checked & " " & o.txt_Pchr.Text & " " & o.txt_nchr.Text & " " &
+        Assert.Equal("True " & vbLf & " 。 False True 20 30", Ui.Run(Function() o.CheckBox1.Checked & " " & o.txt_Pchr.Text & " " & o.txt_nchr.Text & " " &
                                                                       o.chk_pchr.Checked & " " & o.chk_nchr.Checked & " " & o.txt_pre_n.Text & " " & o.txt_next_n.Text))
         Search(f, "苹果")
         Assert.Equal("1、乙有苹果，丙。", Ui.Run(Function() f.TreeView1.Nodes(0).Nodes(0).Nodes(0).Text))

@@ -30,15 +30,15 @@ Public Class SnippetTests
                    Settings1.Default.outn_next = 5
                    Settings1.Default.basic_out = False
                    Settings1.Default.outchr_pre = "."
-                   Settings1.Default.outchr_next = vbCr
+                   Settings1.Default.outchr_next = vbLf
                End Sub)
-        Dim text As String = "xx.ab.cdKEYef" & vbCr & "gh" & vbCr
+        Dim text As String = "xx.ab.cdKEYef" & vbLf & "gh" & vbLf
         Assert.Equal("cdKEYef|6|2", Out(text, 8, 3))
         Ui.Run(Sub()
                    Settings1.Default.prechr_ild = True
                    Settings1.Default.nextchr_ild = True
                End Sub)
-        Assert.Equal(".cdKEYef" & vbCr & "|5|3", Out(text, 8, 3))
+        Assert.Equal(".cdKEYef" & vbLf & "|5|3", Out(text, 8, 3))
         ' Not found within the lengths: the lengths are the bounds.
         Assert.Equal("23456KEY78901|2|5", Out("0123456KEY789012", 7, 3))
     End Sub

@@ -127,11 +127,17 @@ Public Module Ui
 
     ''' <summary>
     ''' The format of each character of a box by its fore colour: R the current hit (the tests paint
-    ''' it red), W other hits (white), . base text (black). Mono paints no back colours.
+    ''' it red), W other hits (white), . base text (black); a line break stays, as Mono gives it no
+    ''' format. Mono paints no back colours.
     ''' </summary>
     Public Function Marks(ByVal box As RichTextBox) As String
         Dim sb As New Text.StringBuilder
+        Dim text As String = box.Text
         For i As Integer = 0 To box.TextLength - 1
+            If text(i) = vbLf Then
+                sb.Append(vbLf)
+                Continue For
+            End If
             box.Select(i, 1)
             Dim c As Color = box.SelectionColor
             sb.Append(If(c = Color.Red, "R", If(c = Color.White, "W", If(c = Color.Black, ".", "?"))))

@@ -31,7 +31,7 @@ Public Class Documents
                     For Each p As XElement In xml.Descendants(w + "p")
                         lines.Add(String.Concat(p.Descendants(w + "t").Select(Function(t) t.Value)))
                     Next
-                    Return String.Join(vbCr, lines)
+                    Return String.Join(vbLf, lines)
                 End Using
             End Using
         End If
