@@ -953,6 +953,8 @@ Partial Public Class Form1
 
         FontDialog1.Font = New System.Drawing.Font("宋体", 10.5F)
         FontDialog1.ShowDialog()
+        ' Mono gives the focus to the form, not back to the box, when the dialog closes.
+        rich_menu.SourceControl.Focus()
 
 
         If RichTextBox1.Focused Then
@@ -1071,6 +1073,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub icon_close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles icon_close.Click
+        ' Under Mono the program keeps running after its last window closes while the icon is shown.
+        NotifyIcon1.Visible = False
         Me.Close()
     End Sub
 

@@ -66,31 +66,38 @@ Public Class MainWindowTests
                End Sub)
     End Sub
 
+    ''' <summary>A right-click on a box: the button's down and up messages; the up shows the box's menu.</summary>
+    Private Shared Sub RightClick(ByVal box As RichTextBox)
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each msg As Integer In {&H204, &H205}
+            wndProc.Invoke(box, {Message.Create(box.Handle, msg, New IntPtr(2), New IntPtr(5 + (5 << 16)))})
+        Next
+    End Sub
+
     <Fact>
     Public Sub The_text_box_menu_selects_all_copies_and_sets_the_font()
         Dim f As Form1 = Ui.Fresh()
-        Ui.Run(Sub()
-                   f.RichTextBox2.Text = "全文 text"
-                   f.RichTextBox2.Focus()
-                   f.全选ToolStripMenuItem.PerformClick()
-                   f.复制ToolStripMenuItem.PerformClick()
-               End Sub)
-        Assert.Equal(7, Ui.Run(Function() f.RichTextBox2.SelectionLength))
-        Assert.Equal("全文 text", Ui.Run(Function() Clipboard.GetText()))
-
         Ui.Answer = Sub(d)
                         Dim sizes As ListBox = CType(Ui.Field(d, "fontsizeListBox"), ListBox)
                         sizes.SelectedIndex = sizes.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToList().IndexOf("20")
-                        ' Windows gives the focus back to the box when the dialog closes; Mono to its container.
-                        AddHandler CType(Ui.Field(d, "form"), Form).VisibleChanged, Sub() f.RichTextBox1.Focus()
                         Ui.Press(d, "okButton")
                     End Sub
         Ui.Run(Sub()
                    f.RichTextBox1.Text = "结果"
-                   f.RichTextBox1.Focus()
+                   RightClick(f.RichTextBox1)
+                   f.字体ToolStripMenuItem.PerformClick()
+                   f.RichTextBox2.Text = "全文 text"
+                   RightClick(f.RichTextBox2)
+                   f.全选ToolStripMenuItem.PerformClick()
+                   RightClick(f.RichTextBox2)
+                   f.复制ToolStripMenuItem.PerformClick()
+                   RightClick(f.RichTextBox2)
                    f.字体ToolStripMenuItem.PerformClick()
                End Sub)
-        Assert.Equal(20.0F, Ui.Run(Function() f.RichTextBox1.Font.Size))
+        Assert.Equal("全文 text", Ui.Run(Function() Clipboard.GetText()))
+        ' With no selection the whole box takes the font, else the selection.
+        Assert.Equal("20 7 20 False", Ui.Run(Function() f.RichTextBox1.Font.Size & " " & f.RichTextBox2.SelectionLength & " " &
+                                                           f.RichTextBox2.SelectionFont.Size & " " & (f.RichTextBox2.Font.Size = 20)))
     End Sub
 
     <Fact>
@@ -104,7 +111,8 @@ Public Class MainWindowTests
                    f.帮助ToolStripMenuItem.PerformClick()
                    f.icon_close.PerformClick()
                End Sub)
-        Assert.True(Ui.Run(Function() f.IsDisposed))
+        ' Mono's program keeps running while the icon is shown.
+        Assert.Equal("True False", Ui.Run(Function() f.IsDisposed & " " & f.NotifyIcon1.Visible))
     End Sub
 
     <Fact>
