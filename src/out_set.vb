@@ -814,12 +814,17 @@ Public Class out_set
         ' Skips the work on an empty preview, for example after Button1_Click has cleared it.
         If RichTextBox1.Text <> "" Then
             RichTextBox1.SelectionStart = hl_start  '避免出错
+            ' The font is read from the first character alone: under Mono a selection that ends
+            ' where a wrapped line ends has no SelectionFont. The same holds in the seven below.
+            RichTextBox1.SelectionLength = 1
+            Dim tmpfont As Font
+            tmpfont = RichTextBox1.SelectionFont
             RichTextBox1.SelectionLength = 2
             '设置字体
             Try
                 ' A family name that is not installed makes the FontFamily constructor throw; the
                 ' catch leaves the preview font unchanged.
-                RichTextBox1.SelectionFont = New Font(New FontFamily(toolhlfont.Text), RichTextBox1.SelectionFont.Size, RichTextBox1.SelectionFont.Style)
+                RichTextBox1.SelectionFont = New Font(New FontFamily(toolhlfont.Text), tmpfont.Size, tmpfont.Style)
             Catch ex As Exception
 
             End Try
@@ -833,9 +838,12 @@ Public Class out_set
 
         If RichTextBox1.Text <> "" Then
             RichTextBox1.SelectionStart = hl_start  '避免出错
+            RichTextBox1.SelectionLength = 1
+            Dim tmpfont As Font
+            tmpfont = RichTextBox1.SelectionFont
             RichTextBox1.SelectionLength = 2
             Try
-                RichTextBox1.SelectionFont = New Font(toolhlfont.Text, haotobang(toolhlsize.Text), RichTextBox1.SelectionFont.Style)
+                RichTextBox1.SelectionFont = New Font(toolhlfont.Text, haotobang(toolhlsize.Text), tmpfont.Style)
                 If toolhlbold.Checked = True Then
                     If toolhlxt.Checked = False Then
                         RichTextBox1.SelectionFont = New Font(toolhlfont.Text, haotobang(toolhlsize.Text), FontStyle.Bold)
@@ -863,19 +871,22 @@ Public Class out_set
         If RichTextBox1.Text <> "" Then
             ' Checked still holds the old state here, so checked means bold is being turned off.
             RichTextBox1.SelectionStart = hl_start
+            RichTextBox1.SelectionLength = 1
+            Dim tmpfont As Font
+            tmpfont = RichTextBox1.SelectionFont
             RichTextBox1.SelectionLength = 2
             If toolhlbold.Checked = True Then
                 If toolhlxt.Checked = False Then
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Regular)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Regular)
                 Else
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Italic)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Italic)
                 End If
                 toolhlbold.Checked = False
             Else
                 If toolhlxt.Checked = False Then
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Bold)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold)
                 Else
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Bold Or FontStyle.Italic)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold Or FontStyle.Italic)
                 End If
                 toolhlbold.Checked = True
             End If
@@ -888,19 +899,22 @@ Public Class out_set
 
         If RichTextBox1.Text <> "" Then
             RichTextBox1.SelectionStart = hl_start
+            RichTextBox1.SelectionLength = 1
+            Dim tmpfont As Font
+            tmpfont = RichTextBox1.SelectionFont
             RichTextBox1.SelectionLength = 2    '''目前理因空白字符和非空白字符均为一个Unicode
             If toolhlxt.Checked = True Then
                 If toolhlbold.Checked = False Then
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Regular)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Regular)
                 Else
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Bold)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold)
                 End If
                 toolhlxt.Checked = False
             Else
                 If toolhlbold.Checked = False Then
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Italic)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Italic)
                 Else
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Bold Or FontStyle.Italic)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold Or FontStyle.Italic)
                 End If
                 toolhlxt.Checked = True
             End If
@@ -934,10 +948,13 @@ Public Class out_set
     Private Sub toolhlnowfont_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlnowfont.SelectedIndexChanged
         If RichTextBox1.Text <> "" Then
             RichTextBox1.SelectionStart = hlnow_start  '避免出错
+            RichTextBox1.SelectionLength = 1
+            Dim tmpfont As Font
+            tmpfont = RichTextBox1.SelectionFont
             RichTextBox1.SelectionLength = 2
             '设置字体
             Try
-                RichTextBox1.SelectionFont = New Font(New FontFamily(toolhlnowfont.Text), RichTextBox1.SelectionFont.Size, RichTextBox1.SelectionFont.Style)
+                RichTextBox1.SelectionFont = New Font(New FontFamily(toolhlnowfont.Text), tmpfont.Size, tmpfont.Style)
             Catch ex As Exception
 
             End Try
@@ -950,9 +967,12 @@ Public Class out_set
     Private Sub toolhlnowsize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlnowsize.SelectedIndexChanged
         If RichTextBox1.Text <> "" Then
             RichTextBox1.SelectionStart = hlnow_start  '避免出错
+            RichTextBox1.SelectionLength = 1
+            Dim tmpfont As Font
+            tmpfont = RichTextBox1.SelectionFont
             RichTextBox1.SelectionLength = 2
             Try
-                RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, haotobang(toolhlnowsize.Text), RichTextBox1.SelectionFont.Style)
+                RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, haotobang(toolhlnowsize.Text), tmpfont.Style)
             Catch ex As Exception
 
             End Try
@@ -965,19 +985,22 @@ Public Class out_set
     Private Sub toolhlnowbold_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlnowbold.Click
         If RichTextBox1.Text <> "" Then
             RichTextBox1.SelectionStart = hlnow_start
+            RichTextBox1.SelectionLength = 1
+            Dim tmpfont As Font
+            tmpfont = RichTextBox1.SelectionFont
             RichTextBox1.SelectionLength = 2
             If toolhlnowbold.Checked = True Then
                 If toolhlnowxt.Checked = False Then
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Regular)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Regular)
                 Else
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Italic)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Italic)
                 End If
                 toolhlnowbold.Checked = False
             Else
                 If toolhlnowxt.Checked = False Then
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Bold)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold)
                 Else
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Bold Or FontStyle.Italic)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold Or FontStyle.Italic)
                 End If
                 toolhlnowbold.Checked = True
             End If
@@ -989,19 +1012,22 @@ Public Class out_set
     Private Sub toolhlnowxt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlnowxt.Click
         If RichTextBox1.Text <> "" Then
             RichTextBox1.SelectionStart = hlnow_start
+            RichTextBox1.SelectionLength = 1
+            Dim tmpfont As Font
+            tmpfont = RichTextBox1.SelectionFont
             RichTextBox1.SelectionLength = 2
             If toolhlnowxt.Checked = True Then
                 If toolhlnowbold.Checked = False Then
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Regular)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Regular)
                 Else
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Bold)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold)
                 End If
                 toolhlnowxt.Checked = False
             Else
                 If toolhlnowbold.Checked = False Then
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Italic)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Italic)
                 Else
-                    RichTextBox1.SelectionFont = New Font(RichTextBox1.SelectionFont.FontFamily, RichTextBox1.SelectionFont.Size, FontStyle.Bold Or FontStyle.Italic)
+                    RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold Or FontStyle.Italic)
                 End If
                 toolhlnowxt.Checked = True
             End If

@@ -113,6 +113,17 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub Bold_then_italic_in_the_current_hit_row_saves_both()
+        Dim o As out_set = OpenDialog(Ui.Fresh())
+        Ui.Run(Sub()
+                   o.toolhlnowbold.PerformClick()
+                   o.toolhlnowxt.PerformClick()
+                   o.Button2.PerformClick()
+               End Sub)
+        Assert.Equal(FontStyle.Bold Or FontStyle.Italic, Ui.Run(Function() Settings1.Default.hlnowfont.Style))
+    End Sub
+
+    <Fact>
     Public Sub The_snippet_settings_are_saved_shown_again_and_bound_the_snippets()
         Dim p As String = Nothing
         Dim f As Form1 = OneFile("甲。" & vbCrLf & "乙有苹果，丙。丁", "苹果", p)
