@@ -15,8 +15,8 @@ Public Class out_set
     ''' </summary>
     Public hlnow_start, hl_start As Integer
     ''' <summary>
-    ''' Working colours. They survive preview rebuilds and reach the settings only through the
-    ''' preview read-back in Button2_Click.
+    ''' Working colours. They survive preview rebuilds; Button2_Click saves the back colours from
+    ''' here and the fore colours through the preview read-back.
     ''' </summary>
     Public tmpbaseforecolor, tmpbasebackcolor, tmphlforecolor, tmphlbackcolor, tmphlnowforecolor, tmphlnowbackcolor As System.Drawing.Color
     ''' <summary>
@@ -124,27 +124,28 @@ Public Class out_set
             MessageBox.Show("显示内容中未包含" + Chr(-24144) + "结果" + Chr(-24143) + "段，请至少添加一次。", "提示", MessageBoxButtons.OK)
             Return
         End If
-        ' Fonts and colours are not taken from the toolbar controls but read back from the
+        ' Fonts and fore colours are not taken from the toolbar controls but read back from the
         ' preview: character 0 for base text, hl_start for the other highlight, hlnow_start for
         ' the current one. The preview must already carry the chosen formats. The "context" check
         ' above keeps both indices on the keyword, and character 0 is base text as long as the
-        ' format does not begin with the keyword.
+        ' format does not begin with the keyword. The back colours come from the working colours,
+        ' because Mono's SelectionBackColor gives back the last colour set, wherever it reads.
         Settings1.Default.set_out = TextBox1.Text
         RichTextBox1.SelectionStart = 0
         RichTextBox1.SelectionLength = 1
         Settings1.Default.basefont = RichTextBox1.SelectionFont
         Settings1.Default.baseforecolor = RichTextBox1.SelectionColor
-        Settings1.Default.basebackcolor = RichTextBox1.SelectionBackColor
+        Settings1.Default.basebackcolor = tmpbasebackcolor
         RichTextBox1.SelectionStart = hl_start
         RichTextBox1.SelectionLength = 1
         Settings1.Default.hlfont = RichTextBox1.SelectionFont
         Settings1.Default.hlforecolor = RichTextBox1.SelectionColor
-        Settings1.Default.hlbackcolor = RichTextBox1.SelectionBackColor
+        Settings1.Default.hlbackcolor = tmphlbackcolor
         RichTextBox1.SelectionStart = hlnow_start
         RichTextBox1.SelectionLength = 1
         Settings1.Default.hlnowfont = RichTextBox1.SelectionFont
         Settings1.Default.hlnowforecolor = RichTextBox1.SelectionColor
-        Settings1.Default.hlnowbackcolor = RichTextBox1.SelectionBackColor
+        Settings1.Default.hlnowbackcolor = tmphlnowbackcolor
         ' CInt cannot convert empty text. The LostFocus handlers below replace an empty box with
         ' 0, and the KeyPress handlers admit only digits.
         Settings1.Default.outn_pre = CInt(txt_pre_n.Text)
@@ -237,6 +238,10 @@ Public Class out_set
         Next
         Settings1.Default.Save()
 
+        ' The back colours that out paints with dft = True, kept for Button2_Click.
+        tmpbasebackcolor = Color.White
+        tmphlbackcolor = Color.Fuchsia
+        tmphlnowbackcolor = Color.Yellow
         ' Runs last with dft = True. The font and size changes above fire their handlers on the
         ' old preview; out then rebuilds the text and basegs restyles it from the reset controls.
         out("n|context|lf|（|pth|）|lf|", True)

@@ -124,6 +124,24 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub Saving_keeps_each_back_colour_and_after_the_defaults_saves_those()
+        Dim f As Form1 = Ui.Fresh()
+        Ui.Run(Sub()
+                   Settings1.Default.basebackcolor = Color.Red
+                   Settings1.Default.Save()
+               End Sub)
+        Dim o As out_set = OpenDialog(f)
+        Ui.Run(Sub() o.Button2.PerformClick())
+        Assert.Equal({Color.Red, Color.Fuchsia, Color.Yellow}, Ui.Run(Function() {Settings1.Default.basebackcolor, Settings1.Default.hlbackcolor, Settings1.Default.hlnowbackcolor}))
+        o = OpenDialog(f)
+        Ui.Run(Sub()
+                   o.Button4.PerformClick()
+                   o.Button2.PerformClick()
+               End Sub)
+        Assert.Equal(Color.White, Ui.Run(Function() Settings1.Default.basebackcolor))
+    End Sub
+
+    <Fact>
     Public Sub The_snippet_settings_are_saved_shown_again_and_bound_the_snippets()
         Dim p As String = Nothing
         Dim f As Form1 = OneFile("甲。" & vbCrLf & "乙有苹果，丙。丁", "苹果", p)
