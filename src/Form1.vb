@@ -353,6 +353,7 @@ Partial Public Class Form1
                 ElseIf form = "pth" Then
                     ck = ck & file_get(x)
                 ElseIf form = "context" Then
+                    t_start = ck.Length
                     ck = ck & duan(x, y)
                 ElseIf form = "lf" Then
                     ck = ck & vbLf
@@ -362,7 +363,8 @@ Partial Public Class Form1
             Next
 
             ck = ck & vbLf
-            t_start = ck.IndexOf(jieguo(x, y), 0)
+            ' The snippet's start plus the hit's offset inside it, as in the other two branches.
+            t_start = t_start + induanstart(x, y)
             t_len = jieguo(x, y).Length
             RichTextBox1.Text = ck
             RichTextBox1.Font = Settings1.Default.basefont
@@ -643,8 +645,11 @@ Partial Public Class Form1
         Dim x As Integer
 
         If (txt_f.Text <> "a") And (txt_f.Text <> "A") Then
-            ' Relies on the KeyPress filter leaving only digits. The implicit String-to-Integer
-            ' conversion throws if the box is empty.
+            ' The KeyPress filter leaves only digits. An empty box or 0 goes to the first file, as a
+            ' number above the count goes to the last.
+            If Val(txt_f.Text) < 1 Then
+                txt_f.Text = 1
+            End If
             f_input = txt_f.Text
 
             '1、文件编号大于最大编号
@@ -663,6 +668,10 @@ Partial Public Class Form1
                     '显示最后一个文件的信息
                     f_now = f_input - 1
                     n_now = CInt(txt_n.Text) - 1
+                    If n_now > jgs(f_now) - 1 Then
+                        n_now = jgs(f_now) - 1
+                    End If
+                    txt_n.Text = n_now + 1
                     RichTextBox2.Text = ""
                     RichTextBox2.Text = str_get(f_now)
                     RichTextBox2.Font = Settings1.Default.basefont
@@ -725,7 +734,10 @@ Partial Public Class Form1
             Case ControlChars.Back
             Case Chr(Keys.Enter), Chr(Keys.Tab)
                 ' Enter and Tab apply the number. Values above the file's count go to its last
-                ' match.
+                ' match, and an empty box or 0 to its first.
+                If Val(txt_n.Text) < 1 Then
+                    txt_n.Text = 1
+                End If
                 x = txt_n.Text
                 If x > jgs(f_now) Then
                     txt_n.Text = jgs(f_now)
@@ -757,6 +769,9 @@ Partial Public Class Form1
 
     Private Sub txt_n_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_n.LostFocus
         Dim x As Integer
+        If Val(txt_n.Text) < 1 Then
+            txt_n.Text = 1
+        End If
         x = txt_n.Text
         If x > jgs(f_now) Then
             txt_n.Text = jgs(f_now)
@@ -952,9 +967,13 @@ Partial Public Class Form1
     Private Sub 字体ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 字体ToolStripMenuItem.Click
 
         FontDialog1.Font = New System.Drawing.Font("宋体", 10.5F)
-        FontDialog1.ShowDialog()
+        Dim result As DialogResult = FontDialog1.ShowDialog()
         ' Mono gives the focus to the form, not back to the box, when the dialog closes.
         rich_menu.SourceControl.Focus()
+        ' Cancel leaves the font as it was.
+        If result <> DialogResult.OK Then
+            Exit Sub
+        End If
 
 
         If RichTextBox1.Focused Then
@@ -1054,7 +1073,7 @@ Partial Public Class Form1
                 My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\tempfile.rtf")
 
             Catch ex As Exception
-
+                MsgBox("保存失败：" & vbCr & ex.Message, MsgBoxStyle.Exclamation, "提示")
             End Try
 
 
@@ -1246,8 +1265,11 @@ Partial Public Class Form1
         Dim str_ngx, str_ng As String
 
 
-        ' Cleared so that an empty or failed scan leaves Nothing for the check after get_filename.
+        ' Cleared so that an empty or failed scan leaves Nothing for the check after get_filename,
+        ' and a load in which every file fails keeps no texts of the last one.
         file_name = Nothing
+        str_file = Nothing
+        file_name_ok = Nothing
         Button3.Enabled = False
         btn_go.Enabled = False
 
@@ -1314,9 +1336,8 @@ Partial Public Class Form1
                         failed_files(loaded) = pth_w_x
                     Else
                         ' str_file and file_name_ok are parallel arrays indexed by x, which only
-                        ' advances on success. ReDim Preserve to x cuts off any longer array left
-                        ' from an earlier load, so after the loop both have one entry per loaded
-                        ' file.
+                        ' advances on success. Both start empty, so after the loop both have one
+                        ' entry per loaded file.
                         ReDim Preserve str_file(x)
                         ReDim Preserve file_name_ok(x)
                         file_name_ok(x) = file_name(f_n)
@@ -1379,6 +1400,13 @@ Partial Public Class Form1
 
 
         If rztsearch_chk.Checked = True Then   '仅在结果中检索
+            '检测用户输入的正则表达式是否有效
+            Try
+                Regex.Matches("test", txt_keyword.Text)
+            Catch ex As Exception
+                MsgBox("您输入的正则表达式有误:" & vbCr & "-----------------------" & vbCr & ex.Message & vbCr & "-----------------------", MsgBoxStyle.Exclamation, "提示")
+                Exit Sub
+            End Try
             '得到下拉菜单的值
             fresh_combo()
 

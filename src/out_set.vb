@@ -238,9 +238,13 @@ Public Class out_set
         Next
         Settings1.Default.Save()
 
-        ' The back colours that out paints with dft = True, kept for Button2_Click.
+        ' The colours that out paints with dft = True, kept for Button2_Click and the rebuilds
+        ' after it.
+        tmpbaseforecolor = Color.Black
         tmpbasebackcolor = Color.White
+        tmphlforecolor = Color.White
         tmphlbackcolor = Color.Fuchsia
+        tmphlnowforecolor = Color.Black
         tmphlnowbackcolor = Color.Yellow
         ' Runs last with dft = True. The font and size changes above fire their handlers on the
         ' old preview; out then rebuilds the text and basegs restyles it from the reset controls.
@@ -676,20 +680,20 @@ Public Class out_set
             Next
         Else
             RichTextBox1.SelectAll()
-            If toolbasebold.Checked = True Then
+            If toolbasebold.Checked = False Then
                 If toolbasext.Checked = True Then
                     RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold Or FontStyle.Italic)
                 Else
                     RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold)
                 End If
-                toolbasebold.Checked = False
+                toolbasebold.Checked = True
             Else
                 If toolbasext.Checked = True Then
                     RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Italic)
                 Else
                     RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Regular)
                 End If
-                toolbasebold.Checked = True
+                toolbasebold.Checked = False
             End If
 
         End If
@@ -737,20 +741,20 @@ Public Class out_set
             Next
         Else
             RichTextBox1.SelectAll()
-            If toolbasext.Checked = True Then
+            If toolbasext.Checked = False Then
                 If toolbasebold.Checked = True Then
                     RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold Or FontStyle.Italic)
                 Else
                     RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Italic)
                 End If
-                toolbasext.Checked = False
+                toolbasext.Checked = True
             Else
                 If toolbasebold.Checked = True Then
                     RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Bold)
                 Else
                     RichTextBox1.SelectionFont = New Font(tmpfont.FontFamily, tmpfont.Size, FontStyle.Regular)
                 End If
-                toolbasext.Checked = True
+                toolbasext.Checked = False
             End If
 
         End If
@@ -759,7 +763,9 @@ Public Class out_set
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        ColorDialog1.ShowDialog()
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
         If hl_start <> -1 And hl_start <> 0 Then
             Dim i As Integer
             For i = 1 To 3
@@ -788,7 +794,9 @@ Public Class out_set
     End Sub
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
-        ColorDialog1.ShowDialog()
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
         If hl_start <> -1 And hl_start <> 0 Then
             Dim i As Integer
 
@@ -816,8 +824,9 @@ Public Class out_set
     '''''''非hlnow的字体格式设置
     Private Sub toolhlfont_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlfont.SelectedIndexChanged
 
-        ' Skips the work on an empty preview, for example after Button1_Click has cleared it.
-        If RichTextBox1.Text <> "" Then
+        ' Skips the work on an empty preview, for example after Button1_Click has cleared it, and
+        ' on one without the keyword (hl_start -1).
+        If RichTextBox1.Text <> "" And hl_start <> -1 Then
             RichTextBox1.SelectionStart = hl_start  '避免出错
             ' The font is read from the first character alone: under Mono a selection that ends
             ' where a wrapped line ends has no SelectionFont. The same holds in the seven below.
@@ -841,7 +850,7 @@ Public Class out_set
 
     Private Sub toolhlsize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlsize.SelectedIndexChanged
 
-        If RichTextBox1.Text <> "" Then
+        If RichTextBox1.Text <> "" And hl_start <> -1 Then
             RichTextBox1.SelectionStart = hl_start  '避免出错
             RichTextBox1.SelectionLength = 1
             Dim tmpfont As Font
@@ -873,7 +882,7 @@ Public Class out_set
     End Sub
 
     Private Sub toolhlbold_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlbold.Click
-        If RichTextBox1.Text <> "" Then
+        If RichTextBox1.Text <> "" And hl_start <> -1 Then
             ' Checked still holds the old state here, so checked means bold is being turned off.
             RichTextBox1.SelectionStart = hl_start
             RichTextBox1.SelectionLength = 1
@@ -902,7 +911,7 @@ Public Class out_set
 
     Private Sub toolhlxt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlxt.Click
 
-        If RichTextBox1.Text <> "" Then
+        If RichTextBox1.Text <> "" And hl_start <> -1 Then
             RichTextBox1.SelectionStart = hl_start
             RichTextBox1.SelectionLength = 1
             Dim tmpfont As Font
@@ -929,10 +938,14 @@ Public Class out_set
     End Sub
 
     Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
-        ColorDialog1.ShowDialog()
-        RichTextBox1.SelectionStart = hl_start
-        RichTextBox1.SelectionLength = 2
-        RichTextBox1.SelectionColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
+        If hl_start <> -1 Then
+            RichTextBox1.SelectionStart = hl_start
+            RichTextBox1.SelectionLength = 2
+            RichTextBox1.SelectionColor = ColorDialog1.Color
+        End If
         ' Stored so the colour survives a preview rebuild; only the two keyword characters at
         ' hl_start are recoloured here.
         tmphlforecolor = ColorDialog1.Color
@@ -941,17 +954,21 @@ Public Class out_set
     End Sub
 
     Private Sub ToolStripButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
-        ColorDialog1.ShowDialog()
-        RichTextBox1.SelectionStart = hl_start
-        RichTextBox1.SelectionLength = 2
-        RichTextBox1.SelectionBackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
+        If hl_start <> -1 Then
+            RichTextBox1.SelectionStart = hl_start
+            RichTextBox1.SelectionLength = 2
+            RichTextBox1.SelectionBackColor = ColorDialog1.Color
+        End If
         tmphlbackcolor = ColorDialog1.Color
         RichTextBox1.SelectionStart = 0
         RichTextBox1.SelectionLength = 0
     End Sub
     '''''''hlnow的字体格式设置
     Private Sub toolhlnowfont_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlnowfont.SelectedIndexChanged
-        If RichTextBox1.Text <> "" Then
+        If RichTextBox1.Text <> "" And hlnow_start <> -1 Then
             RichTextBox1.SelectionStart = hlnow_start  '避免出错
             RichTextBox1.SelectionLength = 1
             Dim tmpfont As Font
@@ -970,7 +987,7 @@ Public Class out_set
     End Sub
 
     Private Sub toolhlnowsize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlnowsize.SelectedIndexChanged
-        If RichTextBox1.Text <> "" Then
+        If RichTextBox1.Text <> "" And hlnow_start <> -1 Then
             RichTextBox1.SelectionStart = hlnow_start  '避免出错
             RichTextBox1.SelectionLength = 1
             Dim tmpfont As Font
@@ -988,7 +1005,7 @@ Public Class out_set
     End Sub
 
     Private Sub toolhlnowbold_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlnowbold.Click
-        If RichTextBox1.Text <> "" Then
+        If RichTextBox1.Text <> "" And hlnow_start <> -1 Then
             RichTextBox1.SelectionStart = hlnow_start
             RichTextBox1.SelectionLength = 1
             Dim tmpfont As Font
@@ -1015,7 +1032,7 @@ Public Class out_set
     End Sub
 
     Private Sub toolhlnowxt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolhlnowxt.Click
-        If RichTextBox1.Text <> "" Then
+        If RichTextBox1.Text <> "" And hlnow_start <> -1 Then
             RichTextBox1.SelectionStart = hlnow_start
             RichTextBox1.SelectionLength = 1
             Dim tmpfont As Font
@@ -1042,10 +1059,14 @@ Public Class out_set
     End Sub
 
     Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
-        ColorDialog1.ShowDialog()
-        RichTextBox1.SelectionStart = hlnow_start
-        RichTextBox1.SelectionLength = 2
-        RichTextBox1.SelectionColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
+        If hlnow_start <> -1 Then
+            RichTextBox1.SelectionStart = hlnow_start
+            RichTextBox1.SelectionLength = 2
+            RichTextBox1.SelectionColor = ColorDialog1.Color
+        End If
         ' Stored so the colour survives a preview rebuild; only the two keyword characters at
         ' hlnow_start are recoloured here.
         tmphlnowforecolor = ColorDialog1.Color
@@ -1054,10 +1075,14 @@ Public Class out_set
     End Sub
 
     Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton10.Click
-        ColorDialog1.ShowDialog()
-        RichTextBox1.SelectionStart = hlnow_start
-        RichTextBox1.SelectionLength = 2
-        RichTextBox1.SelectionBackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
+        If hlnow_start <> -1 Then
+            RichTextBox1.SelectionStart = hlnow_start
+            RichTextBox1.SelectionLength = 2
+            RichTextBox1.SelectionBackColor = ColorDialog1.Color
+        End If
         tmphlnowbackcolor = ColorDialog1.Color
         RichTextBox1.SelectionStart = 0
         RichTextBox1.SelectionLength = 0

@@ -98,6 +98,13 @@ Public Class MainWindowTests
         ' With no selection the whole box takes the font, else the selection.
         Assert.Equal("20 7 20 False", Ui.Run(Function() f.RichTextBox1.Font.Size & " " & f.RichTextBox2.SelectionLength & " " &
                                                            f.RichTextBox2.SelectionFont.Size & " " & (f.RichTextBox2.Font.Size = 20)))
+        ' Cancel leaves the font.
+        Ui.Answer = Sub(d) Ui.Press(d, "cancelButton")
+        Ui.Run(Sub()
+                   RightClick(f.RichTextBox1)
+                   f.字体ToolStripMenuItem.PerformClick()
+               End Sub)
+        Assert.Equal(20, Ui.Run(Function() f.RichTextBox1.Font.Size))
     End Sub
 
     <Fact>

@@ -65,6 +65,9 @@ Public Class SearchTests
         Search(f, "apple")
         Assert.Equal("在2个文件中共找到3条结果", Ui.Run(Function() f.TreeView1.Nodes(0).Text))
         Ui.Run(Sub() f.rztsearch_chk.Checked = True)
+        Search(f, "(")
+        Assert.StartsWith("您输入的正则表达式有误:", Ui.TakeMessages().Single())
+        Assert.Equal("在2个文件中共找到3条结果", Ui.Run(Function() f.TreeView1.Nodes(0).Text))
         Search(f, "pie")
         Assert.Equal("在1个文件中共找到1条结果", Ui.Run(Function() f.TreeView1.Nodes(0).Text))
         Assert.Equal("1、red apple pie and some g", Ui.Run(Function() f.TreeView1.Nodes(0).Nodes(0).Nodes(0).Text))
@@ -135,6 +138,27 @@ Public Class SearchTests
         Assert.Equal("0,0 t1:True t2:....RRRRR...........WWWWW 1/1", where())
         Ui.Run(Sub() Ui.Raise(f, "txt_f_KeyPress", New KeyPressEventArgs("A"c)))
         Assert.Equal("1,0 t1:True t2:....RRRRR 2/1", where())
+
+        ' Leaving a number box: past the last file the hit is kept within that file's count; an
+        ' empty box or 0 is the first.
+        Dim leave As Action(Of TextBox, String) = Sub(box, text) Ui.Run(Sub()
+                                                                          box.Text = text
+                                                                          Ui.Raise(f, box.Name & "_LostFocus", EventArgs.Empty)
+                                                                      End Sub)
+        preHit()
+        leave(f.txt_f, "9")
+        Assert.Equal("1,0 t1:True t2:....RRRRR 2/1", where())
+        leave(f.txt_f, "")
+        Assert.Equal("0,0 t1:True t2:....RRRRR...........WWWWW 1/1", where())
+        nextHit()
+        leave(f.txt_n, "0")
+        Assert.Equal("0,0 t1:True t2:....RRRRR...........WWWWW 1/1", where())
+        nextHit()
+        Ui.Run(Sub()
+                   f.txt_n.Text = ""
+                   Ui.Raise(f, "txt_n_KeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+               End Sub)
+        Assert.Equal("0,0 t1:True t2:....RRRRR...........WWWWW 1/1", where())
     End Sub
 
     <Fact>

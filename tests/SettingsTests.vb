@@ -52,6 +52,10 @@ Public Class SettingsTests
                    o.Button1.PerformClick()
                    Assert.Equal("", o.TextBox1.Text & o.RichTextBox1.Text)
                    o.set_num.PerformClick()
+                   ' Without the keyword in the preview the current-hit row keeps its colour for later.
+                   o.toolhlnowbold.PerformClick()
+                   o.ColorDialog1.Color = Color.Green
+                   o.ToolStripButton9.PerformClick()
                    o.set_get.PerformClick()
                    o.TextBox2.Text = " @ "
                    o.set_str.PerformClick()
@@ -64,7 +68,7 @@ Public Class SettingsTests
                      Ui.Run(Function() o.RichTextBox1.Lines))
         Ui.Run(Sub() o.Button2.PerformClick())
         Assert.True(Ui.Run(Function() o.IsDisposed))
-        Assert.Equal("n|context| @ |pth|lf|", Ui.Run(Function() Settings1.Default.set_out))
+        Assert.Equal("n|context| @ |pth|lf| Color [Green]", Ui.Run(Function() Settings1.Default.set_out & " " & Settings1.Default.hlnowforecolor.ToString()))
         SelectNode(f, "0_0")
         Assert.Equal("1、one apple @ " & p & vbLf & vbLf, Ui.Run(Function() f.RichTextBox1.Text))
     End Sub
@@ -131,14 +135,25 @@ Public Class SettingsTests
                    Settings1.Default.Save()
                End Sub)
         Dim o As out_set = OpenDialog(f)
-        Ui.Run(Sub() o.Button2.PerformClick())
-        Assert.Equal({Color.Red, Color.Fuchsia, Color.Yellow}, Ui.Run(Function() {Settings1.Default.basebackcolor, Settings1.Default.hlbackcolor, Settings1.Default.hlnowbackcolor}))
-        o = OpenDialog(f)
+        ' Cancel in the colour dialog keeps the colour.
+        Ui.Answer = Sub(d) Ui.Press(d, "cancelButton")
         Ui.Run(Sub()
-                   o.Button4.PerformClick()
+                   o.ColorDialog1.Color = Color.Blue
+                   o.ToolStripButton8.PerformClick()
                    o.Button2.PerformClick()
                End Sub)
-        Assert.Equal(Color.White, Ui.Run(Function() Settings1.Default.basebackcolor))
+        Ui.Answer = Nothing
+        Assert.Equal({Color.Red, Color.Fuchsia, Color.Yellow}, Ui.Run(Function() {Settings1.Default.basebackcolor, Settings1.Default.hlbackcolor, Settings1.Default.hlnowbackcolor}))
+        ' A colour picked before the defaults is gone from the preview that a token button builds.
+        o = OpenDialog(f)
+        Ui.Run(Sub()
+                   o.ColorDialog1.Color = Color.Blue
+                   o.ToolStripButton3.PerformClick()
+                   o.Button4.PerformClick()
+                   o.set_num.PerformClick()
+                   o.Button2.PerformClick()
+               End Sub)
+        Assert.Equal({Color.White, Color.Black}, Ui.Run(Function() {Settings1.Default.basebackcolor, Settings1.Default.baseforecolor}))
     End Sub
 
     <Fact>
