@@ -129,10 +129,9 @@ Partial Public Class Form1
         ' in search_go.
         Dim sel_str As String = TreeView1.SelectedNode.Name
         Dim x, y As Integer
-        ' These Static values keep the index of the file shown in RichTextBox2 between calls, so
+        ' This Static value keeps the index of the file shown in RichTextBox2 between calls, so
         ' picking another match in that file can skip the reload.
         Static c_last As Integer
-        Static c_start, c_length As Long
 
         '判断选择的节点，root:所有结果；x|:按文件；x_y:按内容
         If sel_str = "root" Then
@@ -149,7 +148,6 @@ Partial Public Class Form1
             RichTextBox2.Text = ""
 
             Dim dtpstr As String = ""  '段落开始
-            Dim f_start As Integer = 0
             Dim d_start As Integer = 0
             Dim str_pre() As String
             Dim jg_n As Integer
@@ -190,8 +188,6 @@ Partial Public Class Form1
                     '记住各段落结果在各段落中的开始位置，长度
                     t1_start(wj_n, jg_n) = d_start + induanstart(wj_n, jg_n)
                     t1_len(wj_n, jg_n) = jieguo(wj_n, jg_n).Length
-
-                    f_start = dtpstr.Length - 1
                     hanshu.f_pre = t1_start(0, 0)
                     hanshu.n_pre = t1_len(0, 0)
                 Next
@@ -322,8 +318,6 @@ Partial Public Class Form1
             hanshu.len_pre = jieguo(x, 0).Length
             hanshu.txt1_hl_now(t1_start(f_now, n_now), t1_len(f_now, n_now), hanshu.f_pre, hanshu.n_pre)
             hanshu.txt2_hl_now(weizhi(f_now, n_now), jieguo(f_now, n_now).Length, 0, 0)
-            c_start = 0
-            c_length = 0
 
         Else
             hide_link()
@@ -397,8 +391,6 @@ Partial Public Class Form1
 
                 hanshu.txt2_hl_now(weizhi(x, y), jieguo(x, y).Length, 0, 0)
                 c_last = x
-                c_start = weizhi(x, y)
-                c_length = jieguo(x, y).Length
 
             ElseIf x = c_last Then
                 If chk_hl_t2.Checked = False Then
@@ -407,8 +399,6 @@ Partial Public Class Form1
                     hanshu.txt2_hl_now(weizhi(x, y), jieguo(x, y).Length, hanshu.start_pre, hanshu.len_pre)
                 End If
                 c_last = x
-                c_start = weizhi(x, y)
-                c_length = jieguo(x, y).Length
 
             End If
 
@@ -436,7 +426,7 @@ Partial Public Class Form1
         If (e.Button = Windows.Forms.MouseButtons.Right) Then
             Dim x, y As Integer
             Dim t As String
-            Dim node_ As New TreeNode
+            Dim node_ As TreeNode
 
             ' A right-click does not select a TreeView node by itself. Selecting the node under
             ' the cursor makes the menu act on it and raises AfterSelect, which fills both boxes.
@@ -1057,16 +1047,13 @@ Partial Public Class Form1
             sw.Close()
         ElseIf SaveFileDialog1.FilterIndex = 2 Then
             Dim oWord As Microsoft.Office.Interop.Word.Application
-            Dim ofalse_2 As Object
             oWord = New Microsoft.Office.Interop.Word.Application
-            ofalse_2 = System.Type.Missing
-            Dim otrue_2 As Object = True
 
             Try
                 ' Word is fed through a temporary RTF file so the formatting from RichTextBox1
                 ' carries into the saved document.
                 RichTextBox1.SaveFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\tempfile.rtf")
-                oWord.Documents.Open(My.Computer.FileSystem.SpecialDirectories.Temp & "\tempfile.rtf", Visible:=otrue_2)
+                oWord.Documents.Open(My.Computer.FileSystem.SpecialDirectories.Temp & "\tempfile.rtf", Visible:=True)
                 oWord.ActiveDocument.SaveAs(SaveFileDialog1.FileName)
                 oWord.Quit()
                 oWord = Nothing
@@ -1109,8 +1096,6 @@ Partial Public Class Form1
     '获取文件名字集合（TargetFolder为目标路径，如：C:\）
     '关于文件节点的数组
     Function TargetPaths(ByVal TargetFolder As String) As String()
-        '符合条件的文件
-        Dim TargetFiles() As String
         '特定目录下所有的文件夹
         Dim CurrentFolders() As String = System.IO.Directory.GetDirectories(TargetFolder)
         '特定目录下所有的文件
@@ -1584,8 +1569,7 @@ next_s:
 
             '检测用户输入的正则表达式是否有效
             Try
-                Dim testReg As MatchCollection = _
-Regex.Matches("test", txtn_now)
+                Regex.Matches("test", txtn_now)
 
             Catch ex As Exception
                 MsgBox("您输入的正则表达式有误:" & vbCr & "-----------------------" & vbCr & ex.Message & vbCr & "-----------------------", MsgBoxStyle.Exclamation, "提示")
