@@ -1239,7 +1239,7 @@ Partial Public Class Form1
     Sub get_str()
 
         ' -1 means no file has failed. Otherwise it is the last used index of failed_files.
-        Dim loaded As Integer = -1
+        Dim last_failed As Integer = -1
         Dim f_n, x As Integer
         Dim types As String
         Dim i As Integer
@@ -1316,9 +1316,9 @@ Partial Public Class Form1
                     '如果打开的word有错误，记在一个数组中
                     If parser.word_wrong Then
                         parser.word_wrong = False
-                        loaded = loaded + 1
-                        ReDim Preserve failed_files(loaded)
-                        failed_files(loaded) = pth_w_x
+                        last_failed = last_failed + 1
+                        ReDim Preserve failed_files(last_failed)
+                        failed_files(last_failed) = pth_w_x
                     Else
                         ' str_file and file_name_ok are parallel arrays indexed by x, which only
                         ' advances on success. Both start empty, so after the loop both have one
@@ -1344,7 +1344,7 @@ Partial Public Class Form1
 
         End Try
 
-        If loaded > -1 Then
+        If last_failed > -1 Then
             str_ngx = ""
             For Each str_ng In failed_files
                 str_ngx = str_ngx & str_ng & vbCr
@@ -1397,9 +1397,9 @@ Partial Public Class Form1
 
             ' The temporary arrays keep the old layout of wjs_get files by max_y matches. Empty
             ' files are dropped further down.
-            Dim txt2s_Rz(wjs_get - 1, max_y - 1) As String
-            Dim jieguoS_Rz(wjs_get - 1, max_y - 1), duanS_Rz(wjs_get - 1, max_y - 1) As String
-            Dim d_ksS_Rz(wjs_get - 1, max_y - 1), weizhiS_Rz(wjs_get - 1, max_y - 1), jgs_now As Integer
+            Dim duanS_Rz(wjs_get - 1, max_y - 1) As String
+            Dim jieguoS_Rz(wjs_get - 1, max_y - 1), weizhiS_Rz(wjs_get - 1, max_y - 1) As String
+            Dim d_ksS_Rz(wjs_get - 1, max_y - 1), induanstartS_Rz(wjs_get - 1, max_y - 1), jgs_now As Integer
             Dim cntS_Rz(wjs_get - 1) As Object
 
             jgs_now = wjs_get
@@ -1415,15 +1415,15 @@ Partial Public Class Form1
 
                     If result.Count > 0 Then
                         For Each m As Match In result
-                            txt2s_Rz(i, j + 1) = duan(i, v)
+                            duanS_Rz(i, j + 1) = duan(i, v)
 
                             jieguoS_Rz(i, j + 1) = m.Value
-                            weizhiS_Rz(i, j + 1) = m.Index
+                            induanstartS_Rz(i, j + 1) = m.Index
 
                             ' Converts the in-paragraph offset to an offset in the whole file
                             ' text. For example, a paragraph that starts at 120 with the match 7
                             ' characters in gives 127.
-                            duanS_Rz(i, j + 1) = duan_ks(i, v) + m.Index
+                            weizhiS_Rz(i, j + 1) = duan_ks(i, v) + m.Index
                             d_ksS_Rz(i, j + 1) = duan_ks(i, v)
                             j = j + 1
                             ' Keeps only the first match in each paragraph. Each stored paragraph
@@ -1471,7 +1471,7 @@ next_s:
                 For i = 0 To wjs_get - 1
                     '取得结果不为空的文件，组成新的数组
                     '存放str_get 、file_get
-                    If txt2s_Rz(i, 0) IsNot Nothing Then
+                    If duanS_Rz(i, 0) IsNot Nothing Then
                         ReDim Preserve str_get_now(start_n)
                         ReDim Preserve file_get_now(start_n)
 
@@ -1531,19 +1531,19 @@ next_s:
 
                 '将结果不为null的写到新的范围里边去。
                 For i = 0 To jgs_now - 1
-                    If txt2s_Rz(i, 0) IsNot Nothing Then
+                    If duanS_Rz(i, 0) IsNot Nothing Then
                         ' Rows are compacted to the files that kept hits. Columns keep their
                         ' positions, which stay dense from 0 because each file's slots were filled
                         ' in order.
                         For j = 0 To max_y - 1
-                            If txt2s_Rz(i, j) IsNot Nothing Then
-                                duan(y + 1, j) = txt2s_Rz(i, j)
+                            If duanS_Rz(i, j) IsNot Nothing Then
+                                duan(y + 1, j) = duanS_Rz(i, j)
                                 jieguo(y + 1, j) = jieguoS_Rz(i, j)
-                                weizhi(y + 1, j) = duanS_Rz(i, j)
+                                weizhi(y + 1, j) = weizhiS_Rz(i, j)
                                 duan_ks(y + 1, j) = d_ksS_Rz(i, j)
                                 ' induanstart holds the match offset inside its paragraph. weizhi
                                 ' holds the offset in the full file text.
-                                induanstart(y + 1, j) = weizhiS_Rz(i, j)
+                                induanstart(y + 1, j) = induanstartS_Rz(i, j)
 
                             End If
                         Next
