@@ -56,7 +56,7 @@ Public Class out_set
     ''' </summary>
     ''' <param name="dft">是否采用默认设置，True-是|False-否</param>
     ''' <param name="s">显示格式，各项以|分隔</param>
-    Public Function out(s As String, dft As Boolean)
+    Public Sub out(s As String, dft As Boolean)
         ' Rebuilds the whole preview from the format string, replacing any formatting applied by
         ' hand. Each token is rendered twice, once per sample result, with vbLf between the two.
         ' "n", "pth", "context" and "lf" are tokens; anything else is printed as is. The trailing
@@ -108,7 +108,7 @@ Public Class out_set
         Else
             basegs(tmpbaseforecolor, tmpbasebackcolor, tmphlforecolor, tmphlbackcolor, tmphlnowforecolor, tmphlnowbackcolor, hl_start)
         End If
-    End Function
+    End Sub
     ''' <summary>
     ''' Only the format string and the preview are cleared; nothing is saved until Button2_Click.
     ''' </summary>
